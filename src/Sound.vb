@@ -5,7 +5,7 @@ Imports System.Reflection
 Imports System.Reflection.MethodBase
 Imports System.IO
 
-Module Sound
+Public Module Sound
     'Signature: name(byte[] data, IntPtr HMOD, int Flags)
     Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySound" (ByVal data() As Byte, ByVal hMod As IntPtr, ByVal hwFlags As Integer) As Integer
 
