@@ -10,4 +10,12 @@ Public Class SoundTests
         Sound.PlaySound(code)
         Assert.Equal(File.ReadAllBytes(wav), File.ReadAllBytes("played.wav"))
     End Sub
+
+    <Fact>
+    Public Sub PlayWavPlaysTheGivenBytes()
+        File.Delete("played.wav")
+        Dim wav = File.ReadAllBytes("deactivate.wav")
+        Sound.PlayWav(wav)
+        Assert.Equal(wav, File.ReadAllBytes("played.wav"))
+    End Sub
 End Class
