@@ -16,6 +16,7 @@ Public Module Sound
 
     Private ClickSound() As Byte
     Private WavStrm As Stream
+    Private WavPin As GCHandle
 
     Sub PlaySound(ByVal sound As Integer)
         ' Codes outside 0 to 4 keep this default, and 0 plays the wrong-version sound.
@@ -45,8 +46,12 @@ Public Module Sound
     End Sub
 
     Sub PlayWav(ByVal WavResource() As Byte)
-        ' 1 Or 4 = 5: play from the byte array and return without waiting.
+        ' 1 Or 4 = 5: play from the byte array and return without waiting. As winmm reads it
+        ' later, it stays pinned until the next sound.
+        Dim OldPin As GCHandle = WavPin
+        WavPin = GCHandle.Alloc(WavResource, GCHandleType.Pinned)
         PlaySound(WavResource, IntPtr.Zero, SND_ASYNC Or SND_MEMORY)
+        If OldPin.IsAllocated Then OldPin.Free()
     End Sub
 
 End Module
