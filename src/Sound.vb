@@ -40,7 +40,7 @@ Public Module Sound
         ' The bound is inclusive, so a 1000-byte stream gives 1001 elements with the last left
         ' zero.
         ReDim ClickSound(CInt(WavStrm.Length))
-        TempInt = WavStrm.Read(ClickSound, 0, Int(CInt(WavStrm.Length)))
+        TempInt = WavStrm.Read(ClickSound, 0, CInt(WavStrm.Length))
         WavStrm.Close()
         PlayWav(ClickSound)
     End Sub
