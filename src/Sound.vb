@@ -1,8 +1,6 @@
 Option Strict On
-Imports Microsoft.VisualBasic.CompilerServices
 Imports System.Runtime.InteropServices
 Imports System.Reflection
-Imports System.Reflection.MethodBase
 Imports System.IO
 
 Public Module Sound
